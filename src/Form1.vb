@@ -55,8 +55,13 @@ Public Class Form1
 
 
     Private Sub Listen()
-        While True
-            Dim context = listener.GetContext()
+        While listening
+            Dim context As System.Net.HttpListenerContext
+            Try
+                context = listener.GetContext()
+            Catch ex As Exception When Not listening
+                Exit While
+            End Try
             Dim req = context.Request
             Dim res = context.Response
 
@@ -105,8 +110,6 @@ Public Class Form1
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        bukalistener()
-
         Me.dtpTanggalDari.Value = DateTime.Now.AddDays(-3)
 
         ' Buka form full layar utama monitor
@@ -154,6 +157,8 @@ Public Class Form1
             TbPortTarik.Text = My.Settings.porttarik
         End If
 
+        bukalistener()
+
         Me.WindowState = FormWindowState.Minimized
         Me.ShowInTaskbar = True
 
@@ -191,6 +196,7 @@ Public Class Form1
 
             Dim reader As New System.IO.StreamReader(response.GetResponseStream())
             Dim result As String = reader.ReadToEnd()
+            response.Close()
             Console.WriteLine("Response dari API: " & result)
         Catch ex As Exception
             Console.WriteLine("Gagal kirim ke API: " & ex.Message)
@@ -206,6 +212,7 @@ Public Class Form1
 
             Dim reader As New System.IO.StreamReader(response.GetResponseStream())
             Dim result As String = reader.ReadToEnd()
+            response.Close()
             Console.WriteLine("Response dari API: " & result)
         Catch ex As Exception
             Console.WriteLine("Gagal kirim ke API: " & ex.Message)
@@ -305,6 +312,7 @@ Public Class Form1
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         listening = False
+        NotifyIcon1.Visible = False
         If listener IsNot Nothing AndAlso listener.IsListening Then
             listener.Stop()
             listener.Close()
