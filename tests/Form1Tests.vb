@@ -225,6 +225,7 @@ Public Class Form1Tests
                  form.Timer2.Interval = 100
              End Sub)
         Assert.Equal("Tidak ada data", WaitStatus("Tidak", "Gagal"))
+        OnUi(Sub() form.Timer2.Stop())
     End Sub
 
     <Fact>
