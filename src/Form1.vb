@@ -104,6 +104,7 @@ Public Class Form1
                 res.OutputStream.Close()
 
             End If
+            res.Close()
         End While
     End Sub
 
@@ -143,7 +144,7 @@ Public Class Form1
             lastTarik.Text = My.Settings.lastTarik
         End If
 
-        If Not String.IsNullOrEmpty(My.Settings.lastTarik) Then
+        If Not String.IsNullOrEmpty(My.Settings.intervalTarik) Then
             If Not String.IsNullOrEmpty(My.Settings.intervalTarik) AndAlso Val(My.Settings.intervalTarik) > 0 Then
                 TbInterval.Text = My.Settings.intervalTarik
             End If
@@ -262,6 +263,7 @@ Public Class Form1
             Dim key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
 
             key.SetValue(appName, appPath)
+            key.Close()
 
             MessageBox.Show("Berhasil diset untuk auto run.", "Sukses", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
@@ -273,6 +275,7 @@ Public Class Form1
         Try
             Dim key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
             key.DeleteValue("NamaAplikasiKamu", False)
+            key.Close()
             MessageBox.Show("Berhasil hapus untuk auto run.", "Sukses", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MessageBox.Show("Gagal hapus auto run: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

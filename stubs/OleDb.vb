@@ -15,7 +15,9 @@ Namespace Global.System.Data.OleDb
         Public Sub New(connectionString As String)
             Dim builder As New DbConnectionStringBuilder()
             builder.ConnectionString = connectionString
-            DataSource = CStr(builder("Data Source"))
+            Dim value As Object = Nothing
+            builder.TryGetValue("Data Source", value)
+            DataSource = CStr(value)
         End Sub
 
         ' Fails as Jet does when the file is missing or is not an Access database

@@ -120,7 +120,7 @@ Public Class Form1Tests
         Start()
         Pull(mdb, #2027-01-01#, #2027-01-31#)
         Assert.Equal("Tidak ada data", WaitStatus("Selesai", "Gagal", "Tidak"))
-        Pull(IO.Path.Combine(IO.Path.GetTempPath(), "missing.mdb"), #2026-12-01#, #2026-12-05#)
+        Pull("", #2026-12-01#, #2026-12-05#)
         Assert.StartsWith("Gagal: ", WaitStatus("Selesai", "Gagal", "Tidak"))
         Assert.True(OnUi(Function() form.btnLoad.Enabled))
     End Sub
