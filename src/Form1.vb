@@ -232,7 +232,7 @@ Public Class Form1
         cekjadwal()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         My.Settings.pagi = Me.pagi.Text
         My.Settings.sore = Me.sore.Text
         My.Settings.intervalTarik = TbInterval.Text
