@@ -145,7 +145,7 @@ Public Class Form1
         End If
 
         If Not String.IsNullOrEmpty(My.Settings.intervalTarik) Then
-            If Not String.IsNullOrEmpty(My.Settings.intervalTarik) AndAlso Val(My.Settings.intervalTarik) > 0 Then
+            If Val(My.Settings.intervalTarik) > 0 Then
                 TbInterval.Text = My.Settings.intervalTarik
             End If
         End If
