@@ -72,7 +72,7 @@ Public Class Form1Tests
     End Sub
 
     ' Clicks a button that shows a MessageBox, closes the box and returns its caption
-    Private Function ClickSave(button As Button) As String
+    Private Function ClickAndCloseMessageBox(button As Button) As String
         Dim caption As String = Nothing
         OnUi(Sub()
                  Dim closer As New Windows.Forms.Timer() With {.Interval = 200}
@@ -170,10 +170,10 @@ Public Class Form1Tests
     Public Sub SavedPortIsTheOneListenedOnAfterARestart()
         Start()
         OnUi(Sub() form.TbPortTarik.Text = "80")
-        Assert.Equal("Error", ClickSave(form.BtPortTarik))
+        Assert.Equal("Error", ClickAndCloseMessageBox(form.BtPortTarik))
         Assert.Equal("", settings.porttarik)
         OnUi(Sub() form.TbPortTarik.Text = "8092")
-        Assert.Equal("Sukses", ClickSave(form.BtPortTarik))
+        Assert.Equal("Sukses", ClickAndCloseMessageBox(form.BtPortTarik))
         Dispose()
         Start()
         Assert.Equal("...|...|...|0", HttpGet("http://localhost:8092/status"))
@@ -189,13 +189,13 @@ Public Class Form1Tests
                  form.CBtarikauto.Checked = True
                  form.TBServer.Text = "http://localhost:8093"
              End Sub)
-        Assert.Equal("Sukses", ClickSave(form.btnSave))
-        Assert.Equal("Success", ClickSave(form.BTServer))
+        Assert.Equal("Sukses", ClickAndCloseMessageBox(form.btnSave))
+        Assert.Equal("Success", ClickAndCloseMessageBox(form.BTServer))
         Assert.Equal({"06:30", "17:45", "5", "http://localhost:8093"}, {settings.pagi, settings.sore, settings.intervalTarik, settings.server})
         Assert.True(settings.autotarikopenapps)
         Assert.Equal(300000, OnUi(Function() form.Timer2.Interval))
         OnUi(Sub() form.TbInterval.Text = "0")
-        Assert.Equal("Error", ClickSave(form.btnSave))
+        Assert.Equal("Error", ClickAndCloseMessageBox(form.btnSave))
         Assert.Equal(300000, OnUi(Function() form.Timer2.Interval))
     End Sub
 
@@ -232,9 +232,9 @@ Public Class Form1Tests
     Public Sub AutoRunIsSetAndRemoved()
         Start()
         Const runKey As String = "Software\Microsoft\Windows\CurrentVersion\Run"
-        Assert.Equal("Sukses", ClickSave(form.BTAutorun))
+        Assert.Equal("Sukses", ClickAndCloseMessageBox(form.BTAutorun))
         Assert.Equal(Application.ExecutablePath, Microsoft.Win32.Registry.CurrentUser.OpenSubKey(runKey).GetValue("NamaAplikasiKamu"))
-        Assert.Equal("Sukses", ClickSave(form.BTHAutorun))
+        Assert.Equal("Sukses", ClickAndCloseMessageBox(form.BTHAutorun))
         Assert.Null(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(runKey).GetValue("NamaAplikasiKamu"))
     End Sub
 
